@@ -449,7 +449,8 @@ Public Class frmAddGlossaries
         objFile.Multiselect = False
         objFile.Filter = "MS Excel (*.xls)|*.xls|Text files (*.txt)|*.txt|All files (*.*)|*.*"
         objFile.ShowDialog()
-        txtFile.Text = objFile.FileName
+        ' The code splits paths on "\", while the dialog gives them with "/".
+        txtFile.Text = Replace(objFile.FileName, "/", "\")
 
         Try
             If Trim(txtFile.Text) <> "" Then

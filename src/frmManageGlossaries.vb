@@ -207,9 +207,9 @@ Public Class frmManageGLossaries
                     objRow(x) = ""
                 Next
                 objNewTable.Rows.Add(objRow)
-                ' WriteXml writes every table in ds to the selected path. After a successful save,
-                ' ds is left with no tables.
-                ds.WriteXml(cboAvailableGlossaries.SelectedItem) ' Save datatset changes to file
+                ' Only this glossary's table is written to the selected path, as ds may hold other
+                ' glossaries too. After a successful save, ds is left with no tables.
+                ds.Tables(intTableNumber).WriteXml(cboAvailableGlossaries.SelectedItem) ' Save datatset changes to file
                 lstAvailableColumns.Items.Add(Trim(txtColumnName.Text)) ' Add column also for the listbox
                 txtColumnName.Text = ""
                 txtColumnName.Focus()
@@ -267,7 +267,7 @@ Public Class frmManageGLossaries
             Next
 
             ' Write datatable changes back to XML file
-            ds.WriteXml(cboAvailableGlossaries.SelectedItem)
+            ds.Tables(intTableNumber).WriteXml(cboAvailableGlossaries.SelectedItem)
             txtColumnName.Text = ""
 
             ' Remove table from dataset tables
@@ -304,7 +304,7 @@ Public Class frmManageGLossaries
                 lstAvailableColumns.Items.RemoveAt(intIndex + 1)
             End If
         Next
-        ds.WriteXml(cboAvailableGlossaries.SelectedItem) ' Save datatset changes to file
+        ds.Tables(intTableNumber).WriteXml(cboAvailableGlossaries.SelectedItem) ' Save datatset changes to file
         RemoveDSTables(ds)
         stBar.Text = "Column name successfully changed."
     End Sub
@@ -349,7 +349,8 @@ Public Class frmManageGLossaries
         objFileDialog.ShowDialog()
 
         ' If user presses cancel button
-        strFileName = objFileDialog.FileName
+        ' The code splits paths on "\", while the dialog gives them with "/".
+        strFileName = Replace(objFileDialog.FileName, "/", "\")
         ' Cancel leaves FileName empty.
         If strFileName = "" Then Exit Sub
 

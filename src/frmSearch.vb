@@ -60,10 +60,9 @@ Partial Public Class frmSearch
             End Select
         End If
 
-        ' Whenever SampleGL.xml exists, it is written into slot FILE001, replacing whatever
-        ' glossary that slot held. Registry value names are case-insensitive, so the loop
-        ' below reads it back as File001.
-        If cDefaults.FileExists("SampleGL.xml") = True Then fSaveRegistry("Files", Strings.Left(System.Reflection.Assembly.GetExecutingAssembly.Location, InStrRev(System.Reflection.Assembly.GetExecutingAssembly.Location, "\")) & "SampleGL.xml", "FILE001")
+        ' Whenever SampleGL.xml exists, it is written into slot File001, replacing whatever
+        ' glossary that slot held, and the loop below reads it back from there.
+        If cDefaults.FileExists("SampleGL.xml") = True Then fSaveRegistry("Files", Strings.Left(System.Reflection.Assembly.GetExecutingAssembly.Location, InStrRev(System.Reflection.Assembly.GetExecutingAssembly.Location, "\")) & "SampleGL.xml", "File001")
         ' CustomGlossary.xml is only listed, never stored in the registry, so cmdRefresh_Click
         ' has to add it again.
         If cDefaults.FileExists("CustomGlossary.xml") = True Then cboGlossary.Items.Add(Strings.Left(System.Reflection.Assembly.GetExecutingAssembly.Location, InStrRev(System.Reflection.Assembly.GetExecutingAssembly.Location, "\")) & "CustomGlossary.xml")

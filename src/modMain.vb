@@ -198,7 +198,7 @@ Module modMain
                     strFile = "File0" & i
                 End If
                 strFileContents = fReadRegistry(strFile, strMainKey & "\" & strRegistryKey & "\Files")
-                If strFileContents = strFolder & "\" & strNewFileName & ".xml" Then
+                If strFileContents = strFolder & "\" & strNewFileName Then
                     boExists = True
                     Exit For
                 Else

@@ -16,8 +16,8 @@ Public Class Program
     Public Shared Folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
     Public Shared Terms As String = Folder & "\terms.xml"
     Public Shared StartList As New List(Of String)
-    ' The text of the last message box that Answer pressed a button on.
-    Public Shared Message As String
+    ' The texts of the message boxes answered since the last call of Answer.
+    Public Shared Messages As New List(Of String)
     Private Shared tmrAnswer As System.Windows.Forms.Timer
 
     Shared Sub New()
@@ -107,11 +107,12 @@ Public Class Program
         Return lstGlossaries
     End Function
 
-    ' Answers the next modal box or dialog as a user would: a file dialog takes strPath as the
-    ' file name, a folder dialog as the folder; then the button captioned strButton is pressed.
+    ' From now on answers each modal box or dialog as a user would: a file dialog takes strPath as
+    ' the file name, a folder dialog as the folder; then the button captioned strButton, or else
+    ' OK, is pressed. Messages keeps the text of each message box.
     Public Shared Sub Answer(ByVal strButton As String, Optional ByVal strPath As String = "")
-        Message = Nothing
         UI(Sub()
+               Messages.Clear()
                If tmrAnswer IsNot Nothing Then tmrAnswer.Stop()
                tmrAnswer = New System.Windows.Forms.Timer
                tmrAnswer.Interval = 100
@@ -120,24 +121,17 @@ Public Class Program
            End Sub)
     End Sub
 
-    ' Whether the box that Answer waits for came, and no longer waits for it.
-    Public Shared Function Answered() As Boolean
-        UI(Sub() tmrAnswer.Stop())
-        Return Message IsNot Nothing
-    End Function
-
     Private Shared Sub AnswerBox(ByVal strButton As String, ByVal strPath As String)
         For Each frmBox As Form In Application.OpenForms
             If frmBox.Modal And frmBox.GetType.Namespace = "System.Windows.Forms" Then
-                tmrAnswer.Stop()
-                Message = Convert.ToString(Field(frmBox, "msgbox_text"))
+                If Field(frmBox, "msgbox_text") IsNot Nothing Then Messages.Add(Field(frmBox, "msgbox_text"))
                 If TypeOf Field(frmBox, "owner") Is FolderBrowserDialog Then CType(Field(frmBox, "owner"), FolderBrowserDialog).SelectedPath = strPath
                 For Each ctlBox As Control In frmBox.Controls
                     If ctlBox.GetType Is GetType(ComboBox) AndAlso CType(ctlBox, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then ctlBox.Text = strPath
                 Next
-                For Each ctlBox As Control In frmBox.Controls
-                    If ctlBox.Text = strButton Then CType(ctlBox, Button).PerformClick()
-                Next
+                Dim btnAnswer As Button = frmBox.Controls.OfType(Of Button).FirstOrDefault(Function(btn) btn.Text = strButton)
+                If btnAnswer Is Nothing Then btnAnswer = frmBox.Controls.OfType(Of Button).First(Function(btn) btn.Text = "OK")
+                btnAnswer.PerformClick()
                 Exit Sub
             End If
         Next

@@ -1,0 +1,54 @@
+Imports System.IO
+
+Public Class ManageTests
+    Private Function Columns(ByVal strFile As String) As IEnumerable(Of String)
+        Return Program.ReadGlossary(strFile).Columns.Cast(Of DataColumn).Select(Function(dc) dc.ColumnName)
+    End Function
+
+    <Fact>
+    Public Sub ManageAddsGlossaryChangesItsColumnsMovesAndDeletesIt()
+        Dim strFolder As String = Program.Folder & "/manage"
+        Dim strAdded As String = Replace(strFolder, "/", "\") & "\added.xml"
+        Dim strMoved As String = strFolder & "/moved\added.xml"
+        Program.WriteGlossary(strFolder & "/added.xml", "tree|Baum|arbre")
+        Directory.CreateDirectory(strFolder & "/moved")
+        Program.Answer("Yes")
+        Dim frmManage As frmManageGLossaries = Program.PickDialog(Of frmManageGLossaries)(Program.Parent.mnuGlossaryManageGlossaries)
+
+        Program.Answer("Open", strFolder & "/added.xml")
+        Program.Click(frmManage.cmdAddGlossary)
+        Assert.Empty(Program.Messages)
+        Assert.Equal(1, Program.Registered(strAdded))
+        Program.UI(Sub()
+                       frmManage.cboAvailableGlossaries.SelectedItem = strAdded
+                       Assert.Equal({"English", "German", "French"}, frmManage.lstAvailableColumns.Items.Cast(Of String))
+                       frmManage.txtColumnName.Text = "Spanish"
+                   End Sub)
+        Program.Click(frmManage.cmdSaveColumn)
+        Assert.Equal({"English", "German", "French", "Spanish"}, Columns(strAdded))
+        Program.UI(Sub()
+                       frmManage.lstAvailableColumns.SelectedItem = "Spanish"
+                       frmManage.txtColumnName.Text = "Italian"
+                   End Sub)
+        Program.Click(frmManage.cmdEditColumn)
+        Assert.Equal({"English", "German", "French", "Italian"}, Columns(strAdded))
+        Program.UI(Sub() frmManage.lstAvailableColumns.SelectedItem = "German")
+        Program.Answer("Yes")
+        Program.Click(frmManage.cmdDeleteColumn)
+        Assert.Equal({"English", "French", "Italian"}, Columns(strAdded))
+
+        Program.Answer("OK", strFolder & "/moved")
+        Program.Click(frmManage.cmdBrowse)
+        Program.Click(frmManage.cmdSave)
+        Assert.False(File.Exists(strAdded))
+        Assert.Equal("tree", Program.ReadGlossary(strMoved).Rows(0)("English"))
+        Assert.Equal(0, Program.Registered(strAdded))
+        Assert.Equal(1, Program.Registered(strMoved))
+
+        Program.Answer("Yes")
+        Program.Click(frmManage.cmdDeleteGlossary)
+        Assert.False(File.Exists(strMoved))
+        Assert.Equal(0, Program.Registered(strMoved))
+        Program.Click(frmManage.cmdExit)
+    End Sub
+End Class
