@@ -109,7 +109,7 @@ Public Class Program
 
     ' From now on answers each modal box or dialog as a user would: a file dialog takes strPath as
     ' the file name, a folder dialog as the folder; then the button captioned strButton, or else
-    ' OK, is pressed. Messages keeps the text of each message box.
+    ' its first button, is pressed. Messages keeps the text of each message box.
     Public Shared Sub Answer(ByVal strButton As String, Optional ByVal strPath As String = "")
         UI(Sub()
                Messages.Clear()
@@ -130,7 +130,7 @@ Public Class Program
                     If ctlBox.GetType Is GetType(ComboBox) AndAlso CType(ctlBox, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then ctlBox.Text = strPath
                 Next
                 Dim btnAnswer As Button = frmBox.Controls.OfType(Of Button).FirstOrDefault(Function(btn) btn.Text = strButton)
-                If btnAnswer Is Nothing Then btnAnswer = frmBox.Controls.OfType(Of Button).First(Function(btn) btn.Text = "OK")
+                If btnAnswer Is Nothing Then btnAnswer = frmBox.Controls.OfType(Of Button).First
                 btnAnswer.PerformClick()
                 Exit Sub
             End If

@@ -1,0 +1,61 @@
+Imports System.IO
+Imports NPOI.HSSF.UserModel
+
+Public Class ExcelTests
+    ' Writes an .xls workbook with one sheet "Terms" whose first row names the columns.
+    Private Function WriteSheet(ByVal strFile As String, ByVal ParamArray strRows() As String) As String
+        Dim wbBook As New HSSFWorkbook
+        Dim shTerms As NPOI.SS.UserModel.ISheet = wbBook.CreateSheet("Terms")
+        For intRow As Integer = 0 To strRows.Length - 1
+            Dim strCells() As String = Split(strRows(intRow), "|")
+            For intColumn As Integer = 0 To strCells.Length - 1
+                If intColumn = 0 Then shTerms.CreateRow(intRow)
+                shTerms.GetRow(intRow).CreateCell(intColumn).SetCellValue(strCells(intColumn))
+            Next
+        Next
+        Directory.CreateDirectory(Path.GetDirectoryName(strFile))
+        Using fsFile As New FileStream(strFile, FileMode.Create)
+            wbBook.Write(fsFile)
+        End Using
+        Return strFile
+    End Function
+
+    <Fact>
+    Public Sub ExcelSheetImportsWithPickedRenamedColumnsAndIsRegistered()
+        Dim strFolder As String = Program.Folder & "/excel"
+        Dim strCreated As String = strFolder & "\sheet.xml"
+        Dim frmImport As frmAddGlossaries = ImportTests.Browse(WriteSheet(strFolder & "/sheet.xls", "English|German|Note", "house|Haus|old", "garden|Garten|"))
+        Program.UI(Sub() Assert.Equal({"Terms$"}, frmImport.cboSheet.Items.Cast(Of String)))
+        Assert.Equal({"English", "German", "Note"}, ImportTests.Analyze(frmImport))
+        ImportTests.Create(frmImport, strFolder, "English", "German>DE")
+        Dim dtCreated As DataTable = Program.ReadGlossary(strCreated)
+        Assert.Equal({"English", "DE"}, dtCreated.Columns.Cast(Of DataColumn).Select(Function(dc) dc.ColumnName))
+        Assert.Equal({"house|Haus", "garden|Garten"}, ImportTests.Rows(dtCreated))
+        Assert.Equal(1, Program.Registered(strCreated))
+        Program.Click(frmImport.cmdBack)
+    End Sub
+
+    <Fact>
+    Public Sub SheetThatIsNotInTheFileGivesMessageAndNoColumns()
+        Dim frmImport As frmAddGlossaries = ImportTests.Browse(WriteSheet(Program.Folder & "/excel/missing.xls", "English|German", "house|Haus"))
+        Program.UI(Sub() frmImport.cboSheet.SelectedIndex = frmImport.cboSheet.Items.Add("Missing$"))
+        Program.Answer("OK")
+        Assert.Empty(ImportTests.Analyze(frmImport))
+        Assert.StartsWith("The file could not be read.", Program.Messages.Single)
+        Program.Click(frmImport.cmdBack)
+    End Sub
+
+    <Fact>
+    Public Sub ExportToExcelWritesGlossaryThatImportsAgain()
+        Program.Refresh()
+        Program.UI(Sub() Program.Search.cboGlossary.SelectedItem = Program.Terms)
+        Program.Pick(Program.Parent.mnuExportToExcel)
+        Assert.True(File.Exists("Export/terms.xls"))
+        Dim frmImport As frmAddGlossaries = ImportTests.Browse(Path.GetFullPath("Export/terms.xls"))
+        Program.UI(Sub() Assert.Equal({"Digger$"}, frmImport.cboSheet.Items.Cast(Of String)))
+        Assert.Equal({"English", "German", "French"}, ImportTests.Analyze(frmImport))
+        ImportTests.Create(frmImport, Program.Folder & "/reimported", "English", "German", "French")
+        Assert.Equal(ImportTests.Rows(Program.ReadGlossary(Program.Terms)), ImportTests.Rows(Program.ReadGlossary(Program.Folder & "/reimported\terms.xml")))
+        Program.Click(frmImport.cmdBack)
+    End Sub
+End Class
