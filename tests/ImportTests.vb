@@ -63,4 +63,20 @@ Public Class ImportTests
         Assert.Contains(strCreated, Program.Refresh())
         Program.Click(frmImport.cmdBack)
     End Sub
+
+    <Fact>
+    Public Sub ExportToMultitermWritesRecordsThatImportAgain()
+        Program.Refresh()
+        Program.UI(Sub() Program.Search.cboGlossary.SelectedItem = Program.Terms)
+        Program.Pick(Program.Parent.mnuExportToMultiterm)
+        Dim strLines() As String = File.ReadAllLines("Export/terms.txt")
+        Assert.Equal({"**", "<English>house", "<German>Haus", "<French>maison", "**", "<English>House boat"}, strLines.Take(6))
+        Assert.Equal(17, strLines.Length)
+        Assert.Equal("**", strLines.Last)
+        Dim frmImport As frmAddGlossaries = Browse(Path.GetFullPath("Export/terms.txt"))
+        Assert.Equal({"English", "German", "French"}, Analyze(frmImport))
+        Create(frmImport, Program.Folder & "/multiterm", "English", "German", "French")
+        Assert.Equal(Rows(Program.ReadGlossary(Program.Terms)), Rows(Program.ReadGlossary(Program.Folder & "/multiterm\terms.xml")))
+        Program.Click(frmImport.cmdBack)
+    End Sub
 End Class

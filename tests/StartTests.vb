@@ -9,4 +9,12 @@ Public Class StartTests
                    End Sub)
         Assert.NotEqual("", Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Window\Display\Parameters").GetValue("ID"))
     End Sub
+
+    <Fact>
+    Public Sub AboutShowsTheProgramsNameAndClosesWithItsButton()
+        Dim frmMyAbout As frmAbout = Program.PickDialog(Of frmAbout)(Program.Parent.mnuHelpAbout)
+        Program.UI(Sub() Assert.Equal(Program.Parent.Text, frmMyAbout.lblName.Text))
+        Program.Click(frmMyAbout.cmdOK)
+        Program.UI(Sub() Assert.False(frmMyAbout.Visible))
+    End Sub
 End Class
