@@ -31,6 +31,7 @@ Public Class Program
         Dim evReady As New ManualResetEvent(False)
         Dim frmStarted As frmParent = Nothing
         Dim thUI As New Thread(Sub()
+                                   X11.WaitForDisplay()
                                    frmStarted = New frmParent
                                    AddHandler frmStarted.Shown, Sub() evReady.Set()
                                    Application.Run(frmStarted)
@@ -142,4 +143,22 @@ Public Class Program
         If fiField Is Nothing Then Return Nothing
         Return fiField.GetValue(frmBox)
     End Function
+End Class
+
+''' <summary>
+''' Mono's Windows Forms opens the X display once, in a type initializer: when that first connection
+''' fails, no form can be made in this process. Under load it failed now and then at the start of a
+''' test run, so the display is first opened here, again until it answers.
+''' </summary>
+Public Class X11
+    <System.Runtime.InteropServices.DllImport("libX11.so.6")>
+    Private Shared Function XOpenDisplay(ByVal ptrName As IntPtr) As IntPtr
+    End Function
+
+    Public Shared Sub WaitForDisplay()
+        For intTry As Integer = 1 To 100
+            If XOpenDisplay(IntPtr.Zero) <> IntPtr.Zero Then Exit Sub
+            Thread.Sleep(100)
+        Next
+    End Sub
 End Class
