@@ -213,7 +213,12 @@ Partial Public Class frmParent
             If cDefaults.FileExists("GL Digger Help.html") Then
                 path = Microsoft.VisualBasic.Left(System.Reflection.Assembly.GetExecutingAssembly().Location, InStrRev(System.Reflection.Assembly.GetExecutingAssembly().Location, "\")) + "GL Digger Help.html"
                 ' Process.Start opens the HTML file in the program associated with it.
-                Process.Start(path)
+                Try
+                    Process.Start(path)
+                Catch errShell As Exception
+                    ' Mono cannot open a file through the shell: xdg-open hands it to the desktop's browser.
+                    Process.Start("xdg-open", """" + path + """")
+                End Try
             Else
                 MsgBox("Help file could not be found in install directory. Please check for GL Digger Help.html and copy it to the directory where GL Digger is installed.")
             End If

@@ -30,10 +30,21 @@ Public Class GlossaryListTests
     End Sub
 
     <Fact>
-    Public Sub ShowHelpFindsThePageBesideTheProgramOrSaysItIsMissing()
+    Public Sub ShowHelpHandsThePageBesideTheProgramToTheBrowserOrSaysItIsMissing()
+        ' xdg-open runs the command in BROWSER: here a script that records the page it is given.
+        Dim strRecord As String = Path.Combine(Program.Folder, "browser.txt")
+        File.WriteAllText(Path.Combine(Program.Folder, "browser.sh"), "echo ""$1"" > '" & strRecord & "'" & vbLf)
+        Environment.SetEnvironmentVariable("BROWSER", "sh " & Path.Combine(Program.Folder, "browser.sh"))
         Program.Answer("OK")
         Program.Pick(Program.Parent.mnuHelpShowHelp)
         Assert.Empty(Program.Messages)
+        Dim strRecorded As String = ""
+        For intTry As Integer = 1 To 100
+            If File.Exists(strRecord) Then strRecorded = File.ReadAllText(strRecord)
+            If strRecorded.Contains("GL Digger Help.html") Then Exit For
+            System.Threading.Thread.Sleep(100)
+        Next
+        Assert.Contains("GL Digger Help.html", strRecorded)
         File.Move("GL Digger Help.html", "help.moved")
         Try
             Program.Pick(Program.Parent.mnuHelpShowHelp)
