@@ -21,8 +21,8 @@ Public Class CustomDic
     ''' <summary>
     ''' Applies the setup fields to the glossary table and writes the file. With a location ending
     ''' in "CustomGlossary.xml" the existing table is renamed, extended and trimmed. Otherwise, or
-    ''' when reading the file fails, a new file is built from the non-blank names. The outer Catch
-    ''' is empty, so any failure ends the save with no message.
+    ''' when reading the file fails, a new file is built from the non-blank names. Any failure
+    ''' ends the save with its message in the status bar.
     ''' </summary>
     Private Sub SaveCustomFields()
         Dim bFound As Boolean
@@ -143,9 +143,10 @@ Public Class CustomDic
                 End Try
                 ' WriteXml leaves out null cells. A new column with no value in any row would not
                 ' appear in the file and would be gone on the next load. Empty strings in the
-                ' first row keep every column up to intChanges in the file.
+                ' first row keep every column up to intChanges in the file; with all six columns
+                ' there, intChanges has run past the last one.
                 If ds.Tables(table).Rows.Count > 0 Then
-                    For i = 0 To intChanges
+                    For i = 0 To Math.Min(intChanges, ds.Tables(table).Columns.Count - 1)
                         If cDefaults.IsNull(ds.Tables(table).Rows(0).Item(i), "") = "" Then ds.Tables(table).Rows(0).Item(i) = ""
                     Next
                 End If
@@ -279,6 +280,7 @@ Reject:
             GroupBox3.Width = 752
             txtCustomGL.Width = 720
         Catch ex As Exception
+            stBar.Text = ex.Message
         End Try
     End Sub
     Private Sub HideFormControls()

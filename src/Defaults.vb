@@ -3,10 +3,10 @@ Public Class Defaults
 
     Public Function FileExists(ByVal strFile) As Boolean
         Try
-            ' Searches the folder of the running assembly. Dir$ returns only the bare file name,
-            ' so strFile must carry no path. When nothing matches, the function falls through to
-            ' False.
-            If Dir$(Left(System.Reflection.Assembly.GetExecutingAssembly.Location, InStrRev(System.Reflection.Assembly.GetExecutingAssembly.Location, "\")) & strFile) = strFile Then
+            ' Searches the folder of the running assembly. Dir$ returns only the bare file name, as
+            ' it is written on disk, so strFile must carry no path and the letter case is not
+            ' compared. When nothing matches, the function falls through to False.
+            If LCase(Dir$(Left(System.Reflection.Assembly.GetExecutingAssembly.Location, InStrRev(System.Reflection.Assembly.GetExecutingAssembly.Location, "\")) & strFile)) = LCase(strFile) Then
                 Return True
             End If
         Catch ex As Exception

@@ -68,6 +68,7 @@ Public Class frmAddGlossaries
             Loop
             FileClose(1)
         Catch ex As Exception
+            FileClose(1)
         End Try
     End Sub
 
@@ -165,7 +166,8 @@ Public Class frmAddGlossaries
 
     ''' <summary>
     ''' Builds the dataset for the chosen source type and writes it to txtSaveIn\txtNewFileName.xml.
-    ''' It returns the folder so the caller can register the file.
+    ''' It returns the folder so the caller can register the file, or Nothing when building or
+    ''' writing failed, with the reason in the status bar.
     ''' </summary>
     Private Function CreateXMLFile() As String
         'This function will create an xml file based on all the fields in lstSelectedFields from the data in strFile        
@@ -204,11 +206,13 @@ Public Class frmAddGlossaries
             End If
         Catch ex As Exception
             stBar.Text = ex.Message
+            Exit Function
         End Try
         Try
             dsData.WriteXml(strDirectory & "\" & strFileName)
         Catch ex As Exception
             stBar.Text = ex.Message
+            Exit Function
         End Try
         CreateXMLFile = strDirectory
 
@@ -344,11 +348,14 @@ Public Class frmAddGlossaries
             dsMulti.Tables.Add(dtName)
             Return dsMulti
         Catch ex As Exception
+            ' The file is closed for the next import, and CreateXMLFile shows the error.
+            FileClose(1)
+            Throw
         End Try
     End Function
 
     ''' <summary>
-    ''' Returns Nothing for any file that is not .xls.
+    ''' Returns Nothing for any file that is not .xls. A sheet that cannot be read raises its error.
     ''' </summary>
     Function CreateDataset(ByVal strFile As String) As DataSet
         'Create dataset from xls file. If more file types are to be added to the
@@ -380,7 +387,8 @@ Public Class frmAddGlossaries
                 dbConnection.Close()
             End If
         Catch ex As Exception
-
+            dbConnection.Close()
+            Throw
         End Try
     End Function
 
@@ -561,10 +569,12 @@ Public Class frmAddGlossaries
                     strDirectory = CreateXMLFile()
 
                     ' Registration runs after the file has been written, using the folder that
-                    ' CreateXMLFile returns.
-                    AddFileToRegistry(strDirectory, txtNewFileName.Text & ".xml")
+                    ' CreateXMLFile returns. When it failed, its reason stays in the status bar.
+                    If strDirectory <> "" Then
+                        AddFileToRegistry(strDirectory, txtNewFileName.Text & ".xml")
 
-                    stBar.Text = "XML file created in: " & strDirectory & "\" & txtNewFileName.Text & ".xml"
+                        stBar.Text = "XML file created in: " & strDirectory & "\" & txtNewFileName.Text & ".xml"
+                    End If
                 Else
                     stBar.Text = "Action aborted!"
                 End If

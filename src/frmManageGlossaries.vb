@@ -155,14 +155,16 @@ Public Class frmManageGLossaries
 
                 End Try
             Else
-                ' First time file is being added to list
+                ' First time file is being added to list: the first empty slot takes it. "Error"
+                ' means the Files key is not there yet, so every slot is empty.
                 Try
                     For x = 1 To 99
                         If x < 10 Then strRegistryKeyName = "File00" & x
                         If x > 9 Then strRegistryKeyName = "File0" & x
+                        If fReadRegistry(strRegistryKeyName, strMainKey & "\" & strRegistryKey & "\Files") = "" Or fReadRegistry(strRegistryKeyName, strMainKey & "\" & strRegistryKey & "\Files") = "Error" Then Exit For
                     Next
-                Catch exc As Exception
                     fSaveRegistry("Files", strNew, strRegistryKeyName)
+                Catch exc As Exception
                 End Try
             End If
         End If
@@ -218,7 +220,9 @@ Public Class frmManageGLossaries
                 RemoveDSTables(ds)
             End If
         Catch exc As Exception
-
+            ' The column is not kept when the file could not be written.
+            stBar.Text = exc.Message
+            RemoveDSTables(ds)
         End Try
     End Sub
 
@@ -296,7 +300,12 @@ Public Class frmManageGLossaries
         intTableNumber = CheckIfGlossaryOpen(cboAvailableGlossaries.SelectedItem)
         For x = 0 To ds.Tables(intTableNumber).Columns.Count - 1
             If ds.Tables(intTableNumber).Columns(x).ColumnName = lstAvailableColumns.SelectedItem Then
-                ds.Tables(intTableNumber).Columns(x).ColumnName = Trim(txtColumnName.Text)
+                Try
+                    ds.Tables(intTableNumber).Columns(x).ColumnName = Trim(txtColumnName.Text)
+                Catch exc As DuplicateNameException
+                    MsgBox("This column name already exists. Column names need to be unique.")
+                    Exit Sub
+                End Try
                 intIndex = lstAvailableColumns.SelectedIndex
                 ' Inserting the new name at the same index and then removing the old entry, now
                 ' one below, keeps the column's place in the list.
@@ -356,7 +365,7 @@ Public Class frmManageGLossaries
 
         Try
             ' Get filename and close file dialog
-            If Microsoft.VisualBasic.Right(strFileName, 3) = "xml" Then
+            If LCase(Microsoft.VisualBasic.Right(strFileName, 3)) = "xml" Then
                 Try
                     ' Test if file is a valid XML
                     objNewDataSet.ReadXml(strFileName)
@@ -394,7 +403,7 @@ Public Class frmManageGLossaries
         stBar.Text = ""
 
         ' If no glossary is selected, return error message
-        If cboAvailableGlossaries.SelectedIndex > 0 Then
+        If cboAvailableGlossaries.SelectedIndex > -1 Then
             If MsgBox("Are you sure you want to permanently delete the selected glossary?", 4, "Warning!") = 6 Then
                 ' Remove the correct glossary from dataset table
                 Try
@@ -442,7 +451,7 @@ Public Class frmManageGLossaries
         Dim objDialog As New FolderBrowserDialog
         stBar.Text = ""
 
-        If cboAvailableGlossaries.SelectedIndex < 1 Then
+        If cboAvailableGlossaries.SelectedIndex < 0 Then
             MsgBox("Please select a glossary in the Available Glossaries list first.")
         Else
             Try
@@ -472,9 +481,9 @@ Public Class frmManageGLossaries
 
     ''' <summary>
     ''' This writes the renamed table to the old path, updates the registry, copies the file over
-    ''' any existing target, deletes the old file, and swaps the list entry in place. The overwrite
-    ''' question comes up only when Dir returns the bare target name, which means the target already
-    ''' exists.
+    ''' any existing target, deletes the old file (all three only when the name or location
+    ''' changed), and swaps the list entry in place. The overwrite question comes up only when Dir
+    ''' returns the bare target name, which means the target already exists.
     ''' </summary>
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         Dim x As Integer
@@ -528,13 +537,16 @@ Public Class frmManageGLossaries
                 End If
             Next
 
-            ' Change file name in registry.
-            UpdateRegistry(strOldFileName, strNewFileName, strOldFileNameVB)
+            ' With the same name and location there is nothing to move.
+            If strNewFileName <> strOldFileName Then
+                ' Change file name in registry.
+                UpdateRegistry(strOldFileName, strNewFileName, strOldFileNameVB)
 
-            ' Copy file to new location
-            File.Copy(strOldFileName, strNewFileName, True)
-            ' Kill file
-            Kill(strOldFileName)
+                ' Copy file to new location
+                File.Copy(strOldFileName, strNewFileName, True)
+                ' Kill file
+                Kill(strOldFileName)
+            End If
 
             ' Change entry in Available Glossaries list - Combobox - cboAvailableGlossaries
             y = cboAvailableGlossaries.SelectedIndex

@@ -100,6 +100,9 @@ Partial Public Class frmParent
                 MsgBox("Please select a glossary to export.", MsgBoxStyle.Exclamation, "Warning!")
             End If
         Catch err2
+            ' A missing Export folder or a failed write is shown in place of the progress text.
+            System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
+            frmSearch.stBar.Panels(0).Text = err2.Message
         End Try
     End Sub
 
@@ -182,12 +185,16 @@ Partial Public Class frmParent
                 If Response = False Then
                     frmSearch.stBar.Panels(0).Text = "Exporting to MS Excel file..."
                     frmSearch.stBar.Refresh()
+                    ' The glossary is loaded if it is not yet, as for the Multiterm export; a table
+                    ' that is still not found leaves "File not created." as the result.
+                    CheckIfGlossaryOpen(frmSearch.cboGlossary.SelectedItem)
+                    res = "File not created."
                     For X = 0 To ds.Tables.Count - 1
                         If ds.Tables(X).TableName = RetrieveFileName(ExcelFileName) Then
                             res = CreateExcel(ds.Tables(X), ExcelOutput)
                         End If
                     Next X
-                    ' A non-empty result from CreateExcel is shown as the status text.
+                    ' A non-empty result is shown as the status text.
                     If res = "" Then
                         frmSearch.stBar.Panels(0).Text = "Excel file created: " & ExcelOutput
                     Else

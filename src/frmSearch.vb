@@ -25,6 +25,7 @@ Partial Public Class frmSearch
             ' Makes sure the key exists before values are read or written. Writing under
             ' LocalMachine usually needs administrator rights, and any failure is ignored.
             rw = LocalMachine.CreateSubKey(strMainKey & "\" & strRegistryKey)
+            rw.Close()
             rw = Nothing
         Catch exc As Exception
 
@@ -209,6 +210,8 @@ Partial Public Class frmSearch
 
 
         Catch e As Exception
+            ' The grid is returned unstyled, so the caller keeps its grid.
+            GridStyle = grd
         End Try
     End Function
     ''' <summary>
@@ -301,7 +304,8 @@ Partial Public Class frmSearch
                     TempString = "File0" & icount
                 End If
                 RegValue = fReadRegistry(TempString, strMainKey & "\" & strRegistryKey & "\Files")
-                If RegValue <> "" Then cboGlossary.Items.Add(RegValue)
+                ' "Error" means the Files key is not there yet: no glossary is registered.
+                If RegValue <> "" And RegValue <> "Error" Then cboGlossary.Items.Add(RegValue)
             Next
         Catch exc As Exception
 
@@ -378,9 +382,9 @@ Partial Public Class frmSearch
                 If chkSearchAllFields.Checked = False Then
                     FilterString = "[" & cboSourceLanguage.Text & "]" & CreateSearchString(cboSearchString.Text)
                     If cboAndOr.Text <> "" And Trim(cboSearchString2.Text) <> "" Then
-                        ' NOT becomes "AND [col] Not = 'x'". AND and OR are inserted as typed,
+                        ' NOT becomes "AND Not [col] = 'x'". AND and OR are inserted as typed,
                         ' e.g. "[English] = 'cat' OR [English] = 'dog'".
-                        If cboAndOr.Text = "NOT" Then FilterString = FilterString & " And [" & cboSourceLanguage.Text & "] Not " & CreateSearchString(cboSearchString2.Text) Else FilterString = FilterString & " " & cboAndOr.Text & " [" & cboSourceLanguage.Text & "] " & CreateSearchString(cboSearchString2.Text)
+                        If cboAndOr.Text = "NOT" Then FilterString = FilterString & " And Not [" & cboSourceLanguage.Text & "] " & CreateSearchString(cboSearchString2.Text) Else FilterString = FilterString & " " & cboAndOr.Text & " [" & cboSourceLanguage.Text & "] " & CreateSearchString(cboSearchString2.Text)
                     End If
                 Else
                     ' Each column gets its own bracketed group with both terms, and the groups
@@ -388,7 +392,7 @@ Partial Public Class frmSearch
                     For i = 0 To cboSourceLanguage.Items.Count - 1
                         FilterString = FilterString & "([" & cboSourceLanguage.Items(i) & "] " & CreateSearchString(cboSearchString.Text)
                         If cboAndOr.Text <> "" And Trim(cboSearchString2.Text) <> "" Then
-                            If cboAndOr.Text = "NOT" Then FilterString = FilterString & " And [" & cboSourceLanguage.Items(i) & "] Not " & CreateSearchString(cboSearchString2.Text) Else FilterString = FilterString & " " & cboAndOr.Text & " [" & cboSourceLanguage.Items(i) & "] " & CreateSearchString(cboSearchString2.Text)
+                            If cboAndOr.Text = "NOT" Then FilterString = FilterString & " And Not [" & cboSourceLanguage.Items(i) & "] " & CreateSearchString(cboSearchString2.Text) Else FilterString = FilterString & " " & cboAndOr.Text & " [" & cboSourceLanguage.Items(i) & "] " & CreateSearchString(cboSearchString2.Text)
                         End If
                         If i < cboSourceLanguage.Items.Count - 1 Then FilterString = FilterString & ") or " Else FilterString = FilterString & ")"
                     Next
@@ -398,11 +402,16 @@ Partial Public Class frmSearch
                 grdResults = GridStyle(grdResults, dv1)
             End If
         Catch exc As Exception
-
+            ' A filter the view cannot take ends the search: the reason is shown, not a result.
+            MsgBox(exc.Message, , Nothing)
+            stBar.Panels(1).Text = ""
+            stBar.Panels(2).Text = ""
+            Cursor.Current = Cursors.Default
+            Exit Sub
         End Try
 
         ' This history update runs even when validation stopped the search, but not after the
-        ' wildcard Exit Sub. Only text not already in the list is added.
+        ' wildcard Exit Sub or a failed search. Only text not already in the list is added.
         For i = 0 To cboSearchString.Items.Count - 1
             If cboSearchString.Items(i) = cboSearchString.Text Then blFound = True
         Next
@@ -457,7 +466,8 @@ Partial Public Class frmSearch
                 bolChange = False
             End If
         Catch exc As Exception
-
+            ' The edits stay in the grid, and the flag stays set, so the save can be tried again.
+            stBar.Panels(0).Text = exc.Message
         End Try
 
     End Sub

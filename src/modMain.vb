@@ -40,9 +40,9 @@ Module modMain
         Dim strErrMessage As String
         Try
             xd.Load(strXMLFile)
-            ' Item(1) is the second top-level node; when an XML declaration comes first, this is
-            ' the root element whose children are the glossary rows.
-            Dim n1 As Xml.XmlNode = xd.ChildNodes.Item(1)
+            ' The root element, whose children are the glossary rows, with or without an XML
+            ' declaration before it.
+            Dim n1 As Xml.XmlNode = xd.DocumentElement
             xbParent = xl.Workbooks.Add
 
             Dim sh As Excel.Worksheet
@@ -70,6 +70,7 @@ Module modMain
             xbParent.SaveAs(strXLSFile)
             xbParent.Close()
             xbParent = Nothing
+            xl.Quit()
             xl = Nothing
 
             'close all excel programs
@@ -86,6 +87,8 @@ Module modMain
 
         Catch exp As Exception
             strErrMessage = exp.Message
+            ' An export that fails partway leaves no hidden Excel running.
+            If Not xl Is Nothing Then xl.Quit()
         End Try
 
         Return strErrMessage
@@ -158,13 +161,15 @@ Module modMain
                 If intTableNumber = 0 And ds.Tables.Count > 0 Then intTableNumber = ds.Tables.Count
                 If intTableNumber = 0 Then
                     ' An empty dataset takes the file directly, and the loop below keeps index 0
-                    ' unless a table is named after the file.
+                    ' unless a table is named after the file. That table is then named after the
+                    ' file, as in the merge below, so a later lookup by name finds it.
                     ds.ReadXml(strGL)
                     For i = 0 To ds.Tables.Count - 1
                         If ds.Tables(i).TableName = RetrieveFileName(strGL) Then
                             intTableNumber = i
                         End If
                     Next
+                    ds.Tables(intTableNumber).TableName = RetrieveFileName(strGL)
                 Else
                     dsNew.ReadXml(strGL)
                     ' The last table read is renamed to the bare file name, so a later lookup by
@@ -202,8 +207,9 @@ Module modMain
                     boExists = True
                     Exit For
                 Else
-                    ' Remembers the first empty slot, where a new entry is written.
-                    If strFileContents = "" And strBlank = "" Then
+                    ' Remembers the first empty slot, where a new entry is written. "Error" means
+                    ' the Files key is not there yet, so every slot is empty.
+                    If (strFileContents = "" Or strFileContents = "Error") And strBlank = "" Then
                         strBlank = strFile
                     End If
                 End If
@@ -231,6 +237,8 @@ Module modMain
                 rkey = oRegKey.CreateSubKey(strRegistryKey & "\" & sKey)
                 rkey.SetValue(sSubKey, sValue)
             End If
+            rkey.Close()
+            oRegKey.Close()
         Catch exp As Exception
             If exp.ToString.GetTypeCode = TypeCode.String Then
 

@@ -8,6 +8,11 @@ Namespace Excel
 
     Public Class Application
         Public ReadOnly Property Workbooks As New Workbooks
+
+        ' Ends Excel. The stand-in runs inside this program and keeps no file open, so there is
+        ' nothing left to end.
+        Public Sub Quit()
+        End Sub
     End Class
 
     Public Class Workbooks

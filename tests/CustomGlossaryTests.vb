@@ -38,4 +38,30 @@ Public Class CustomGlossaryTests
         Program.Click(frmCustom.cmdExit)
         Assert.Contains("CustomGlossary.xml", Program.Refresh())
     End Sub
+
+    <Fact>
+    Public Sub CustomGlossarySaveReportsItsErrorAndKeepsAllSixColumns()
+        Program.Refresh()
+        File.Delete("CustomGlossary.xml")
+        Program.Pick(Program.Parent.mnuGlossaryCustomGlossary)
+        Dim frmCustom As CustomDic = Program.Parent.MdiChildren.OfType(Of CustomDic).Last
+        Dim strNames() As String = {"English", "English", "French", "Spanish", "Italian", "Dutch"}
+        Program.UI(Sub()
+                       For intSlot As Integer = 1 To 6
+                           CType(frmCustom.Controls.Find("chk" & intSlot, True)(0), CheckBox).Checked = True
+                           frmCustom.Controls.Find("txtCustomF" & intSlot, True)(0).Text = strNames(intSlot - 1)
+                       Next
+                   End Sub)
+        Program.Click(frmCustom.cmdSave)
+        Program.UI(Sub() Assert.Contains("English", frmCustom.stBar.Text))
+        Assert.False(File.Exists("CustomGlossary.xml"))
+        Program.UI(Sub() frmCustom.txtCustomF2.Text = "German")
+        Program.Click(frmCustom.cmdSave)
+        Program.UI(Sub() frmCustom.txtCustomF6.Text = "Polish")
+        Program.Click(frmCustom.cmdSave)
+        Assert.Equal({"English", "German", "French", "Spanish", "Italian", "Polish"}, Columns())
+        Program.Click(frmCustom.cmdExit)
+        File.Delete("CustomGlossary.xml")
+        Program.Refresh()
+    End Sub
 End Class

@@ -42,6 +42,13 @@ Public Class ExcelTests
         Program.Answer("OK")
         Assert.Empty(ImportTests.Analyze(frmImport))
         Assert.StartsWith("The file could not be read.", Program.Messages.Single)
+        ' The workbook is gone by the time the glossary is created.
+        Program.UI(Sub() frmImport.cboSheet.SelectedItem = "Terms$")
+        ImportTests.Analyze(frmImport)
+        File.Delete(Program.Folder & "/excel/missing.xls")
+        ImportTests.Create(frmImport, Program.Folder & "/excel", "English")
+        Program.UI(Sub() Assert.Contains("missing.xls", frmImport.stBar.Text))
+        Assert.False(File.Exists(Program.Folder & "/excel\missing.xml"))
         Program.Click(frmImport.cmdBack)
     End Sub
 
@@ -57,5 +64,14 @@ Public Class ExcelTests
         ImportTests.Create(frmImport, Program.Folder & "/reimported", "English", "German", "French")
         Assert.Equal(ImportTests.Rows(Program.ReadGlossary(Program.Terms)), ImportTests.Rows(Program.ReadGlossary(Program.Folder & "/reimported\terms.xml")))
         Program.Click(frmImport.cmdBack)
+        ' A listed glossary whose file is gone cannot be loaded, and is not exported.
+        Program.WriteGlossary(Program.Folder & "\vanished.xml", "tree|Baum|arbre")
+        AddFileToRegistry(Program.Folder, "vanished.xml")
+        Program.Refresh()
+        File.Delete(Program.Folder & "/vanished.xml")
+        Program.UI(Sub() Program.Search.cboGlossary.SelectedItem = Program.Folder & "\vanished.xml")
+        Program.Pick(Program.Parent.mnuExportToExcel)
+        Program.UI(Sub() Assert.Equal("File not created.", Program.Search.stBar.Panels(0).Text))
+        Assert.False(File.Exists("Export/vanished.xls"))
     End Sub
 End Class

@@ -13,6 +13,24 @@ Public Class GlossaryListTests
     End Sub
 
     <Fact>
+    Public Sub RefreshAndRegistrationWorkBeforeTheFilesKeyIsMade()
+        Dim rkFiles As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Digger\Files")
+        Dim dicValues As Dictionary(Of String, Object) = rkFiles.GetValueNames.ToDictionary(Function(strName) strName, Function(strName) rkFiles.GetValue(strName))
+        Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Digger\Files")
+        Try
+            Assert.DoesNotContain("Error", Program.Refresh())
+            AddFileToRegistry(Program.Folder, "first.xml")
+            Assert.Equal(Program.Folder & "\first.xml", Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Digger\Files").GetValue("File001"))
+        Finally
+            Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Digger\Files", False)
+            rkFiles = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Digger\Files")
+            For Each kvValue As KeyValuePair(Of String, Object) In dicValues
+                rkFiles.SetValue(kvValue.Key, kvValue.Value)
+            Next
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub DeleteGlossaryRemovesFileRegistryValueAndListEntry()
         Dim strGone As String = Program.Folder & "\gone.xml"
         Program.WriteGlossary(strGone, "tree|Baum|arbre")

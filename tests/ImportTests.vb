@@ -65,6 +65,31 @@ Public Class ImportTests
     End Sub
 
     <Fact>
+    Public Sub FailedImportIsReportedAndNotRegistered()
+        Dim strFile As String = Program.Folder & "/failed.txt"
+        Dim strFolder As String = Program.Folder & "/failed"
+        File.WriteAllText(strFile, "**" & vbCrLf & "<English>house" & vbCrLf & "<German>Haus" & vbCrLf & "**" & vbCrLf)
+        Dim frmImport As frmAddGlossaries = Browse(strFile)
+        Analyze(frmImport)
+        ' Two columns under one new name: the concept table cannot be built.
+        Create(frmImport, strFolder, "English>Term", "German>Term")
+        Program.UI(Sub() Assert.Contains("column", frmImport.stBar.Text))
+        Assert.False(File.Exists(strFolder & "\failed.xml"))
+        Assert.Equal(0, Program.Registered(strFolder & "\failed.xml"))
+        ' The text file was closed again: the same import with two names goes through.
+        Program.UI(Sub() frmImport.lstSelectedFields.Items.Clear())
+        Create(frmImport, strFolder, "English", "German")
+        Assert.Equal({"house|Haus"}, Rows(Program.ReadGlossary(strFolder & "\failed.xml")))
+        ' The save-in folder is gone by the time the file is created.
+        Program.UI(Sub() frmImport.txtNewFileName.Text = "gone")
+        Directory.Delete(strFolder, True)
+        Program.Click(frmImport.cmdCreateXMLFile)
+        Program.UI(Sub() Assert.DoesNotContain("XML file created", frmImport.stBar.Text))
+        Assert.Equal(0, Program.Registered(strFolder & "\gone.xml"))
+        Program.Click(frmImport.cmdBack)
+    End Sub
+
+    <Fact>
     Public Sub ExportToMultitermWritesRecordsThatImportAgain()
         Program.Refresh()
         Program.UI(Sub() Program.Search.cboGlossary.SelectedItem = Program.Terms)
@@ -78,5 +103,12 @@ Public Class ImportTests
         Create(frmImport, Program.Folder & "/multiterm", "English", "German", "French")
         Assert.Equal(Rows(Program.ReadGlossary(Program.Terms)), Rows(Program.ReadGlossary(Program.Folder & "/multiterm\terms.xml")))
         Program.Click(frmImport.cmdBack)
+        Directory.Delete("Export", True)
+        Try
+            Program.Pick(Program.Parent.mnuExportToMultiterm)
+            Program.UI(Sub() Assert.Contains("terms.txt", Program.Search.stBar.Panels(0).Text))
+        Finally
+            Directory.CreateDirectory("Export")
+        End Try
     End Sub
 End Class

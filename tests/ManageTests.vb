@@ -32,6 +32,11 @@ Public Class ManageTests
                    End Sub)
         Program.Click(frmManage.cmdEditColumn)
         Assert.Equal({"English", "German", "French", "Italian"}, Columns(strAdded))
+        Program.UI(Sub() frmManage.txtColumnName.Text = "English")
+        Program.Answer("OK")
+        Program.Click(frmManage.cmdEditColumn)
+        Assert.StartsWith("This column name already exists.", Program.Messages.Single)
+        Assert.Equal({"English", "German", "French", "Italian"}, Columns(strAdded))
         Program.UI(Sub() frmManage.lstAvailableColumns.SelectedItem = "German")
         Program.Answer("Yes")
         Program.Click(frmManage.cmdDeleteColumn)
@@ -50,5 +55,36 @@ Public Class ManageTests
         Assert.False(File.Exists(strMoved))
         Assert.Equal(0, Program.Registered(strMoved))
         Program.Click(frmManage.cmdExit)
+    End Sub
+
+    <Fact>
+    Public Sub FirstListedGlossaryIsSavedInPlaceMovedWhenUnregisteredAndDeleted()
+        Dim strFirst As String = Replace(Program.Folder, "/", "\") & "\first\first.xml"
+        Dim strMoved As String = Program.Folder & "/first/moved\first.xml"
+        Dim objSample As Object = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Digger\Files").GetValue("File001")
+        Program.WriteGlossary(strFirst, "tree|Baum|arbre")
+        Directory.CreateDirectory(Program.Folder & "/first/moved")
+        Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Digger\Files", True).SetValue("File001", strFirst)
+        Try
+            Program.Answer("Yes")
+            Dim frmManage As frmManageGLossaries = Program.PickDialog(Of frmManageGLossaries)(Program.Parent.mnuGlossaryManageGlossaries)
+            Program.UI(Sub() frmManage.cboAvailableGlossaries.SelectedIndex = 0)
+            Program.Click(frmManage.cmdSave)
+            Assert.True(File.Exists(strFirst))
+            Assert.Equal(1, Program.Registered(strFirst))
+
+            Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Digger\Files", True).DeleteValue("File001")
+            Program.Answer("OK", Program.Folder & "/first/moved")
+            Program.Click(frmManage.cmdBrowse)
+            Program.Click(frmManage.cmdSave)
+            Assert.Equal(1, Program.Registered(strMoved))
+
+            Program.Answer("Yes")
+            Program.Click(frmManage.cmdDeleteGlossary)
+            Assert.False(File.Exists(strMoved))
+            Program.Click(frmManage.cmdExit)
+        Finally
+            Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Digger\Files", True).SetValue("File001", objSample)
+        End Try
     End Sub
 End Class

@@ -1,3 +1,5 @@
+Imports System.IO
+
 Public Class SearchTests
     ' Sets the options ("Wild", "Case", "All", or "AND", "OR" or "NOT" with strTerm2) and the term,
     ' clicks Search in the glossary strGlossary and returns the English column of the hits.
@@ -46,6 +48,23 @@ Public Class SearchTests
     End Sub
 
     <Fact>
+    Public Sub SearchFindsACopiedGlossaryAndReportsAFilterItCannotTake()
+        Dim strCopy As String = Program.Folder & "\copy.xml"
+        File.Copy(Program.Folder & "/terms.xml", Program.Folder & "/copy.xml", True)
+        AddFileToRegistry(Program.Folder, "copy.xml")
+        Program.Refresh()
+        Assert.Equal({"garden"}, SearchFor("English", "garden", strGlossary:=strCopy))
+        Program.UI(Sub()
+                       Program.Search.chkWildSearch.Checked = True
+                       Program.Search.cboSearchString.Text = "[x"
+                   End Sub)
+        Program.Answer("OK")
+        Program.Click(Program.Search.cmdSearch)
+        Assert.Contains("[x", Program.Messages.Single)
+        Program.UI(Sub() Assert.Equal("", Program.Search.stBar.Panels(2).Text))
+    End Sub
+
+    <Fact>
     Public Sub SearchRefusesMissingGlossaryEmptyTermAndWildcardInside()
         Program.Refresh()
         Program.Answer("OK")
@@ -63,9 +82,9 @@ Public Class SearchTests
 
     <Fact>
     Public Sub ChangesInTheGridAreSavedToTheGlossaryFile()
-        Dim strEdited As String = Program.Folder & "\edit.xml"
+        Dim strEdited As String = Program.Folder & "/edit\edit.xml"
         Program.WriteGlossary(strEdited, "house|Haus|maison", "garden|Garten|jardin")
-        AddFileToRegistry(Program.Folder, "edit.xml")
+        AddFileToRegistry(Program.Folder & "/edit", "edit.xml")
         Program.Refresh()
         Program.Pick(Program.Parent.mnuGlossaryAllowChanges)
         Try
@@ -75,6 +94,11 @@ Public Class SearchTests
             Program.Answer("Yes")
             Program.Click(Program.Search.cmdSaveChanges)
             Assert.Equal({"house|Haus|maison", "garden|Gartenhaus|jardin"}, ImportTests.Rows(Program.ReadGlossary(strEdited)))
+            ' The glossary's folder is gone: the failed save is reported.
+            Directory.Delete(Program.Folder & "/edit", True)
+            Program.UI(Sub() Program.Search.grdResults(0, 1) = "Gartenlaube")
+            Program.Click(Program.Search.cmdSaveChanges)
+            Program.UI(Sub() Assert.Contains("edit.xml", Program.Search.stBar.Panels(0).Text))
         Finally
             Program.Pick(Program.Parent.mnuGlossaryAllowChanges)
         End Try
