@@ -370,8 +370,8 @@ Public Class frmManageGLossaries
                     ' Test if file is a valid XML
                     objNewDataSet.ReadXml(strFileName)
                     objNewDataSet = Nothing
-                    ' Add filename to combobox and registry
-                    cboAvailableGlossaries.Items.Add(strFileName)
+                    ' Add filename to combobox and registry, each once, as the registry check does
+                    If Not cboAvailableGlossaries.Items.Contains(strFileName) Then cboAvailableGlossaries.Items.Add(strFileName)
                     intPos = InStrRev(strFileName, "\")
                     strFilePath = Microsoft.VisualBasic.Left(strFileName, intPos - 1)
                     strFileName = Microsoft.VisualBasic.Right(strFileName, Len(strFileName) - intPos)

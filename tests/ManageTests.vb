@@ -19,7 +19,11 @@ Public Class ManageTests
         Program.Click(frmManage.cmdAddGlossary)
         Assert.Empty(Program.Messages)
         Assert.Equal(1, Program.Registered(strAdded))
+        Program.Answer("Open", strFolder & "/added.xml")
+        Program.Click(frmManage.cmdAddGlossary)
+        Assert.Equal(1, Program.Registered(strAdded))
         Program.UI(Sub()
+                       Assert.Equal(1, frmManage.cboAvailableGlossaries.Items.Cast(Of String).Count(Function(strItem) strItem = strAdded))
                        frmManage.cboAvailableGlossaries.SelectedItem = strAdded
                        Assert.Equal({"English", "German", "French"}, frmManage.lstAvailableColumns.Items.Cast(Of String))
                        frmManage.txtColumnName.Text = "Spanish"
