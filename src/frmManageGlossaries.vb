@@ -254,7 +254,7 @@ Public Class frmManageGLossaries
         End If
 
         ' Ask user if he really wants to delete the selected column
-        If MsgBox("Do you really want to delete the selected column?", 4) = 6 Then
+        If MsgBox("Do you really want to delete the selected column?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             intTableNumber = CheckIfGlossaryOpen(cboAvailableGlossaries.SelectedItem)
 
             ' Find and delete column from datatable and listbox
@@ -404,7 +404,7 @@ Public Class frmManageGLossaries
 
         ' If no glossary is selected, return error message
         If cboAvailableGlossaries.SelectedIndex > -1 Then
-            If MsgBox("Are you sure you want to permanently delete the selected glossary?", 4, "Warning!") = 6 Then
+            If MsgBox("Are you sure you want to permanently delete the selected glossary?", MsgBoxStyle.YesNo, "Warning!") = MsgBoxResult.Yes Then
                 ' Remove the correct glossary from dataset table
                 Try
                     For x = 0 To ds.Tables.Count - 1
@@ -435,7 +435,7 @@ Public Class frmManageGLossaries
                 End Try
             End If
         Else
-            MsgBox("Please select a glossary to delete.", 48, "Warning!")
+            MsgBox("Please select a glossary to delete.", MsgBoxStyle.Exclamation, "Warning!")
         End If
     End Sub
 
@@ -515,7 +515,7 @@ Public Class frmManageGLossaries
         ' Check that file does not exist already in new location
         If Dir(strNewFileName) = txtFileName.Text & ".xml" Then
             ' Ask user if he wants to replace existing file
-            If MsgBox("This file already exists at the new location. Do you want to overwrite the existing file?", 4) = 6 Then
+            If MsgBox("This file already exists at the new location. Do you want to overwrite the existing file?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 blnContinue = True
             Else
                 stBar.Text = "Action aborted."
