@@ -27,7 +27,6 @@ Public Class frmAddGlossaries
     ''' and the first "&gt;" on a line, so "&lt;English&gt;house" adds "English".
     ''' </summary>
     Private Sub ReadMultitermFile(ByVal strFile As String)
-        Dim lngTag As Integer
         Dim strTag As String
         Dim intCounter As Integer
         Dim strItems(100) As String
@@ -77,7 +76,6 @@ Public Class frmAddGlossaries
     ''' learn its columns.
     ''' </summary>
     Private Sub ReadExcelFile(ByVal strFile As String)
-        Dim dr As DataRow
         Dim intCounter As Integer
         Dim intCounter2 As Integer
         Dim blnFound As Boolean
@@ -280,7 +278,6 @@ Public Class frmAddGlossaries
     ''' </summary>
     Private Function CreateDatasetMultiterm(ByVal strFile As String, ByVal strNewFileName As String, ByVal dsMulti As DataSet) As DataSet
         Dim intCounter As Integer
-        Dim intCounter2 As Integer
         Dim intResult As Integer
         Dim strOldName(lstFields.Items.Count) As String
         Dim strNewName(lstFields.Items.Count) As String

@@ -238,8 +238,6 @@ Partial Public Class frmSearch
     End Function
     Private Sub cboGlossary_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboGlossary.SelectedIndexChanged
         Dim i As Integer
-        Dim dsTemp As New DataSet
-        Dim dr As DataRow
         Dim icount As Integer
         Cursor.Current = Cursors.WaitCursor
         stBar.Panels(0).Text = "Loading glossory: " & cboGlossary.Text & "..."
@@ -338,7 +336,7 @@ Partial Public Class frmSearch
     Private Sub cmdSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSearch.Click
         Dim blFound As Boolean
         Dim dv1 As New DataView
-        Dim i, ind, j As Integer
+        Dim i As Integer
         Dim FilterString As String
         Try
             Cursor.Current = Cursors.WaitCursor

@@ -276,7 +276,7 @@ Module modMain
         Dim cmd As New System.Data.OleDb.OleDbCommand()
         Dim strErrorMessage As String
         Dim i As Integer
-        Dim strSQL, strSQLi, strValues, strColumns, strColumn, strValue As String
+        Dim strSQL, strSQLi, strColumns, strColumn, strValue As String
         Try
             For i = 0 To dt.Columns.Count - 1
                 ' Blank captions are skipped here and in the insert loop, so column and value
