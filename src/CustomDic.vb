@@ -337,7 +337,7 @@ Reject:
     ''' </summary>
     Private Sub LoadFormControls()
         Dim newds As New DataSet
-        Dim intCustomTable As Boolean
+        Dim bCustomTable As Boolean
         ' At 520 only GroupBox1 shows (right edge 504). GroupBox2, from x 520 to 768, stays out of
         ' view.
         Me.Width = 520
@@ -348,10 +348,10 @@ Reject:
         Try
             For I3 = 0 To ds.Tables.Count - 1
                 If Strings.Right(ds.Tables(I3).TableName, 18) = "CustomGlossary.xml" Then
-                    intCustomTable = True
+                    bCustomTable = True
                     ' Columns(0) to Columns(5) are read by position. A table with fewer than six
                     ' columns throws at the first missing one and the Catch ends the loading, so
-                    ' only the slots that exist are filled. intCustomTable is already True by
+                    ' only the slots that exist are filled. bCustomTable is already True by
                     ' then, so the file is not read again.
                     field = ds.Tables(I3).Columns(0).ColumnName
                     If field <> "" Then
@@ -403,7 +403,7 @@ Reject:
         ' Reached only when no table in ds carries the glossary name. If the file is absent, the
         ' form opens at 792 wide so the user starts with the setup fields, since there are no
         ' columns to add entries to.
-        If intCustomTable = False Then
+        If bCustomTable = False Then
             Try
                 If cDefaults.FileExists("CustomGlossary.xml") Then
                     i = 0
@@ -598,9 +598,9 @@ Reject:
     ''' is non-blank, but the entry boxes are cleared either way.
     ''' </summary>
     Private Sub cmdAddRecord_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddRecord.Click
-        Dim intCustom As Boolean
+        Dim bCustom As Boolean
         ' Holds seven elements, 0 to 6. Only 1 to 6 are used, one per slot.
-        Dim intReplace(6) As Boolean
+        Dim bReplace(6) As Boolean
         Dim newds As New DataSet
         Dim i As Integer
         stBar.Text = ""
@@ -610,30 +610,30 @@ Reject:
                     Dim row As DataRow = ds.Tables(i).NewRow()
                     If lbl1.Text <> "" Then
                         row(0) = Trim(txtCF1.Text)
-                        If Trim(txtCF1.Text) <> "" Then intReplace(1) = True
+                        If Trim(txtCF1.Text) <> "" Then bReplace(1) = True
                     End If
                     If lbl2.Text <> "" Then
                         row(1) = Trim(txtCF2.Text)
-                        If Trim(txtCF2.Text) <> "" Then intReplace(2) = True
+                        If Trim(txtCF2.Text) <> "" Then bReplace(2) = True
                     End If
                     If lbl3.Text <> "" Then
                         row(2) = Trim(txtCF3.Text)
-                        If Trim(txtCF3.Text) <> "" Then intReplace(3) = True
+                        If Trim(txtCF3.Text) <> "" Then bReplace(3) = True
                     End If
                     If lbl4.Text <> "" Then
                         row(3) = Trim(txtCF4.Text)
-                        If Trim(txtCF4.Text) <> "" Then intReplace(4) = True
+                        If Trim(txtCF4.Text) <> "" Then bReplace(4) = True
                     End If
                     If lbl5.Text <> "" Then
                         row(4) = Trim(txtCF5.Text)
-                        If Trim(txtCF5.Text) <> "" Then intReplace(5) = True
+                        If Trim(txtCF5.Text) <> "" Then bReplace(5) = True
                     End If
                     If lbl6.Text <> "" Then
                         row(5) = Trim(txtCF6.Text)
-                        If Trim(txtCF6.Text) <> "" Then intReplace(6) = True
+                        If Trim(txtCF6.Text) <> "" Then bReplace(6) = True
                     End If
 
-                    If intReplace(1) = True Or intReplace(2) = True Or intReplace(3) = True Or intReplace(4) = True Or intReplace(5) = True Or intReplace(6) = True Then
+                    If bReplace(1) = True Or bReplace(2) = True Or bReplace(3) = True Or bReplace(4) = True Or bReplace(5) = True Or bReplace(6) = True Then
                         ds.Tables(i).Rows.Add(row)
                         stBar.Text = "Record successfully added!"
                         ' newds gains a copy of the table, so the file holds the glossary alone,
@@ -655,11 +655,11 @@ Reject:
                 End Try
                 ' Set even when adding failed, so the "could not be found" message means only that
                 ' no table matched.
-                intCustom = True
+                bCustom = True
             End If
         Next i
         newds = Nothing
-        If intCustom = False Then stBar.Text = "Custom glossary could not be found."
+        If bCustom = False Then stBar.Text = "Custom glossary could not be found."
     End Sub
 
     Private Sub cmdAddRecord_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddRecord.MouseHover

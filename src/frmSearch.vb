@@ -238,7 +238,7 @@ Partial Public Class frmSearch
     End Function
     Private Sub cboGlossary_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboGlossary.SelectedIndexChanged
         Dim i As Integer
-        Dim icount As Integer
+        Dim intTableNumber As Integer
         Cursor.Current = Cursors.WaitCursor
         stBar.Panels(0).Text = "Loading glossory: " & cboGlossary.Text & "..."
         stBar.Panels(1).Text = ""
@@ -251,9 +251,9 @@ Partial Public Class frmSearch
         Try
             ' The returned value is used directly as the index into ds.Tables. Any failure is
             ' shown in the status bar instead of being raised.
-            icount = CheckIfGlossaryOpen(cboGlossary.Text)
-            For i = 0 To ds.Tables(icount).Columns.Count - 1
-                cboSourceLanguage.Items.Add(ds.Tables(icount).Columns(i).ColumnName)
+            intTableNumber = CheckIfGlossaryOpen(cboGlossary.Text)
+            For i = 0 To ds.Tables(intTableNumber).Columns.Count - 1
+                cboSourceLanguage.Items.Add(ds.Tables(intTableNumber).Columns(i).ColumnName)
             Next
             If cboSourceLanguage.Items.Count > 0 Then cboSourceLanguage.SelectedIndex = 0
             cboSearchString.Focus()
