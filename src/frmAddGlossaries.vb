@@ -357,7 +357,7 @@ Public Class frmAddGlossaries
     Function CreateDataset(ByVal strFile As String) As DataSet
         'Create dataset from xls file. If more file types are to be added to the
         'conversion process then this  would be the place to add the necessary code.
-        Dim dsData As Object = New DataSet
+        Dim dsData As New DataSet
         Dim excelAdapter As OleDbDataAdapter
         Dim dbConnection As OleDbConnection
 

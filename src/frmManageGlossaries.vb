@@ -376,7 +376,7 @@ Public Class frmManageGLossaries
                     strFilePath = Microsoft.VisualBasic.Left(strFileName, intPos - 1)
                     strFileName = Microsoft.VisualBasic.Right(strFileName, Len(strFileName) - intPos)
                     ' Add file to list
-                    AddFileToRegistry((strFilePath), strFileName)
+                    AddFileToRegistry(strFilePath, strFileName)
                 Catch exc As Exception
                     MsgBox("The tool cannot open this file. Please open the file in a browser to make sure that it is a valid xml file.")
                 End Try
